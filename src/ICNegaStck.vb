@@ -334,16 +334,16 @@ Public Class ICNegaStck
         End With
         With DataGridView1
             .Columns("rowid").Width = 75 : .Columns("rowid").HeaderText = "S.No."
-            .Columns("brancode").Width = 50
+            .Columns("BranCode").Width = 50
             .Columns("ItemCode").Width = 100
             .Columns("ItemDesc").Width = 300
-            .Columns("branddesc").Width = 100
+            .Columns("BrandDesc").Width = 100
             .Columns("DrQty").Width = 100 : .Columns("DrQty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("DrAmnt").Width = 100 : .Columns("DrAmnt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("crQty").Width = 100 : .Columns("crQty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("crAmnt").Width = 100 : .Columns("crAmnt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("balQty").Width = 100 : .Columns("balQty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("balAmnt").Width = 100 : .Columns("balAmnt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("CrQty").Width = 100 : .Columns("CrQty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("CrAmnt").Width = 100 : .Columns("CrAmnt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("BalQty").Width = 100 : .Columns("BalQty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("BalAmnt").Width = 100 : .Columns("BalAmnt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         End With
         Me.Cursor = Cursors.Default
         ' If Compute fails, or returns DBNull for an empty result, the assignment error is skipped
@@ -449,6 +449,22 @@ Public Class ICNegaStck
         BranchList.ClearSelected()
         For n = 0 To BranchList.Items.Count - 1
             BranchList.SetItemCheckState(n, CheckState.Checked)
+        Next
+    End Sub
+
+    Private Sub locaall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles locaall.Click
+        Dim n As Integer
+        localist.ClearSelected()
+        For n = 0 To localist.Items.Count - 1
+            localist.SetItemCheckState(n, CheckState.Checked)
+        Next
+    End Sub
+
+    Private Sub locanone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles locanone.Click
+        Dim n As Integer
+        localist.ClearSelected()
+        For n = 0 To localist.Items.Count - 1
+            localist.SetItemCheckState(n, CheckState.Unchecked)
         Next
     End Sub
 
