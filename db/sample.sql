@@ -4,7 +4,7 @@ insert into branch values (1,'Main Branch'),(2,'City Branch'),(3,'Port Branch');
 insert into icloca values (1,'Main Store',0),(2,'Show Room',null),(3,'Old Yard',1);
 insert into icitembrands values ('B01','Acme'),('B02','Zenith');
 insert into icitems values ('A100','Steel Bolt','B01'),('A200','Copper Wire','B01'),
-  ('A300','Paint Can','B02'),('A400','Glue Tube','B02');
+  ('A300','Paint Can "Red", 1L','B02'),('A400','Glue Tube','B02');
 insert into ictran values
   (1,1,'A100','2026-02-10',5,50,1,1,0),
   (1,2,'A100','2026-03-05',3,30,1,1,null),
