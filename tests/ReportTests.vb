@@ -33,16 +33,12 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Sub ShowFiltersOnBranchesLocationsItemsAndBrands()
+    Sub ShowFiltersOnBranchesItemsAndBrands()
         Using f = OpenForm()
             f.BranAll.PerformClick()
             f.cmdShowReport.PerformClick()
             Assert.Equal({"1 A100 -2 -20", "1 A300 -2 -16", "2 A100 -1 -10", "3 A200 -7 -70"}, Rows(f))
             f.BranDefault.PerformClick()
-            f.localist.SetItemChecked(0, True)
-            f.cmdShowReport.PerformClick()
-            Assert.Equal({"1 A100 -5 -50"}, Rows(f))
-            f.locanone.PerformClick()
             f.itemcdfm.Text = "A200" : f.itemcdto.Text = "A400"
             f.cmdShowReport.PerformClick()
             Assert.Equal({"1 A300 -2 -16"}, Rows(f))

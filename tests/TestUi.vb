@@ -14,17 +14,17 @@ Module TestUi
         Return f
     End Function
 
-    ' Runs action; the first modal window that it opens is handed to answer, then closed if still
-    ' open. Returns that window, or Nothing when none opened.
+    ' Runs action; the first modal window that it opens is handed to answer once it has had time
+    ' to take the focus, then closed if still open. Returns that window, or Nothing when none opened.
     Function WithModal(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As Form
-        Dim seen As Form = Nothing
-        Dim t As New Timer With {.Interval = 200}
+        Dim seen As Form = Nothing, ticks As Integer = 0
+        Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
-                               seen = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.Modal)
+                               If seen Is Nothing Then seen = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.Modal)
                                If seen Is Nothing Then Exit Sub
-                               t.Stop()
-                               If answer IsNot Nothing Then answer(seen)
-                               If Not seen.IsDisposed AndAlso seen.Visible Then seen.Close()
+                               ticks += 1
+                               If ticks = 4 AndAlso answer IsNot Nothing Then answer(seen)
+                               If ticks = 10 AndAlso Not seen.IsDisposed AndAlso seen.Visible Then seen.Close()
                            End Sub
         t.Start()
         action()
@@ -47,6 +47,11 @@ Module TestUi
     ' The report's rows as "branch item balqty balamnt".
     Function Rows(ByVal f As ICNegaStck) As String()
         Return f.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Format("{0} {1} {2:0.##} {3:0.##}", r.Cells("BranCode").Value, r.Cells("ItemCode").Value, r.Cells("BalQty").Value, r.Cells("BalAmnt").Value)).ToArray()
+    End Function
+
+    ' An answer that types keys into the window, for its own message loop to take.
+    Function Typing(ByVal keys As String) As Action(Of Form)
+        Return Sub(w) SendKeys.Send(keys)
     End Function
 
     ' Raises a control's protected On... event method, as a mouse or key would.
