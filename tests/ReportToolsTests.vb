@@ -5,7 +5,7 @@ Public Class ReportToolsTests
     Sub LookupsPutThePickedCodeInTheBox()
         Using f = OpenForm()
             ' ">" then Enter on the second row, and a double-click on a row.
-            WithModal(Sub() f.h_itemcdfm.PerformClick(), Typing("{DOWN}{ENTER}"))
+            WithModal(Sub() f.h_itemcdfm.PerformClick(), Sub(w) SendKeys.Send("{DOWN}{ENTER}"))
             Assert.Equal("A200", f.itemcdfm.Text)
             Dim pick As Action(Of Form) = Sub(w) Raise(CType(w, HelpGrid).DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 1))
             Dim list = WithModal(Sub() Raise(f.itemcdto, "OnKeyDown", New KeyEventArgs(Keys.F2)), pick)

@@ -49,11 +49,6 @@ Module TestUi
         Return f.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Format("{0} {1} {2:0.##} {3:0.##}", r.Cells("BranCode").Value, r.Cells("ItemCode").Value, r.Cells("BalQty").Value, r.Cells("BalAmnt").Value)).ToArray()
     End Function
 
-    ' An answer that types keys into the window, for its own message loop to take.
-    Function Typing(ByVal keys As String) As Action(Of Form)
-        Return Sub(w) SendKeys.Send(keys)
-    End Function
-
     ' Raises a control's protected On... event method, as a mouse or key would.
     Sub Raise(ByVal c As Control, ByVal onEvent As String, ByVal e As EventArgs)
         c.GetType().GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
