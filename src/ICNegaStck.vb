@@ -154,14 +154,14 @@ Public Class ICNegaStck
         mdateto = dateto.Value
         ' The day count runs from the From date to today and includes both ends. With a limit of
         ' 90 and a From date 100 days back, the count is 101. The dates are then reset to today
-        ' minus 90 and that date plus 30, and the run stops so the user can run it again. Only the
-        ' From date is checked.
+        ' minus 89, the earliest From date whose count is 90, and that date plus 30, and the run
+        ' stops so the user can run it again. Only the From date is checked.
         If sReportLimitDays <> 0 Then
             Dim nLimitTaken As Integer = 0
             nLimitTaken = DateDiff(DateInterval.Day, mdatefm, Now())
             nLimitTaken = nLimitTaken + 1
             If nLimitTaken > sReportLimitDays Then
-                mdatefm = Now().AddDays(sReportLimitDays * -1)
+                mdatefm = Now().AddDays((sReportLimitDays - 1) * -1)
                 mdateto = mdatefm.AddDays(30)
                 MsgBox("Please dont use date beyond { " & Format(mdatefm, sDTDefaultFMT) & " } ")
                 datefm.Value = mdatefm
@@ -346,8 +346,9 @@ Public Class ICNegaStck
             .Columns("BalAmnt").Width = 100 : .Columns("BalAmnt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         End With
         Me.Cursor = Cursors.Default
-        ' If Compute fails, or returns DBNull for an empty result, the assignment error is skipped
-        ' and the box keeps its earlier text.
+        ' The boxes are cleared first. If Compute fails, or returns DBNull for an empty result, the
+        ' assignment error is skipped and the box stays empty.
+        tqty.Text = "" : tamount.Text = ""
         On Error Resume Next
         tqty.Text = dtTable.Compute("sum(balqty)", "")
         tamount.Text = dtTable.Compute("sum(balamnt)", "")
@@ -387,6 +388,7 @@ Public Class ICNegaStck
             .WebBrowser1.DocumentText = htmlstr
             .ShowDialog()
         End With
+        ogl.Dispose()
 
     End Sub
     Private Sub GLTranlist_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
@@ -473,8 +475,8 @@ Public Class ICNegaStck
         BranchList.ClearSelected()
         For n = 0 To BranchList.Items.Count - 1
             BranchList.SelectedItem = n
-            ' Only the numeric value of each item's first character is compared with sBranCode.
-            If Val(VB.Left(UCase(BranchList.Items(n).ToString), 1)) = sBranCode Then
+            ' The numeric value of the code before the first dash is compared with sBranCode.
+            If Val(Split(BranchList.Items(n).ToString, "-")(0)) = sBranCode Then
                 BranchList.SetItemCheckState(n, CheckState.Checked)
             Else
                 BranchList.SetItemCheckState(n, CheckState.Unchecked)

@@ -72,11 +72,14 @@ Public Class ReportTests
         Using f = OpenForm()
             sReportLimitDays = 90
             f.datefm.Value = Today.AddDays(-100)
-            Dim limit As Date = Now.AddDays(-90)
+            Dim limit As Date = Now.AddDays(-89)
             Assert.Equal("Please dont use date beyond { " & Format(limit, "dd/MMM/yyyy") & " } ", MsgOf(Sub() f.cmdShowReport.PerformClick()))
             Assert.Equal(limit.Date, f.datefm.Value.Date)
             Assert.Equal(limit.AddDays(30).Date, f.dateto.Value.Date)
-            Assert.Equal(0, f.DataGridView1.Rows.Count)
+            Assert.Null(f.DataGridView1.DataSource)
+            ' Run again on the reset dates: the report runs.
+            Assert.Null(MsgOf(Sub() f.cmdShowReport.PerformClick()))
+            Assert.NotNull(f.DataGridView1.DataSource)
         End Using
     End Sub
 
