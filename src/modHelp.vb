@@ -17,6 +17,7 @@ Module modHelp
         oHelp.ReturnField = returnField
         oHelp.DataGridView1.DataSource = getdata(dsnCompType, dsnCompStr, mQuery)
         oHelp.ShowDialog()
+        oHelp.Dispose()
         Return If(oHelp.Picked, currentValue)
     End Function
 End Module
@@ -33,5 +34,6 @@ Module ADLinkDoc
         oLedger.Text = title & " : " & itemCode
         oLedger.DataGridView1.DataSource = getdata(dsnCompType, dsnCompStr, mQuery, itemCode, branch)
         oLedger.ShowDialog()
+        oLedger.Dispose()
     End Sub
 End Module

@@ -8,8 +8,13 @@ Public Class ReportToolsTests
             WithModal(Sub() f.h_itemcdfm.PerformClick(), Sub(w) SendKeys.Send("{DOWN}{ENTER}"))
             Assert.Equal("A200", f.itemcdfm.Text)
             Dim pick As Action(Of Form) = Sub(w) Raise(CType(w, HelpGrid).DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 1))
-            Dim list = WithModal(Sub() Raise(f.itemcdto, "OnKeyDown", New KeyEventArgs(Keys.F2)), pick)
-            Assert.Equal({"A100", "A200", "A300", "A400"}, CType(list, HelpGrid).DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
+            ' The list is disposed once closed, so its rows are read while it is open.
+            Dim codes As Object() = Nothing
+            WithModal(Sub() Raise(f.itemcdto, "OnKeyDown", New KeyEventArgs(Keys.F2)), Sub(w)
+                                                                                           codes = CType(w, HelpGrid).DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value).ToArray()
+                                                                                           pick(w)
+                                                                                       End Sub)
+            Assert.Equal({"A100", "A200", "A300", "A400"}, codes)
             Assert.Equal("A200", f.itemcdto.Text)
             WithModal(Sub() f.h_brandcdfm.PerformClick(), pick)
             Assert.Equal("B02", f.brandcdfm.Text)
@@ -27,9 +32,14 @@ Public Class ReportToolsTests
         Using f = OpenForm()
             f.BranAll.PerformClick()
             f.cmdShowReport.PerformClick()
-            Dim ledger = CType(WithModal(Sub() Raise(f.DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(2, 0))), HelpGrid)
-            Assert.Equal("View Item Ledger : A100", ledger.Text)
-            Assert.Equal({"2026-02-10 1 5 50", "2026-03-05 2 3 30", "2026-03-20 1 -10 -100"}, ledger.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Format("{0:yyyy-MM-dd} {1} {2:0.##} {3:0.##}", r.Cells(0).Value, r.Cells(1).Value, r.Cells(2).Value, r.Cells(3).Value)))
+            ' The ledger is disposed once closed, so it is read while it is open.
+            Dim title As String = Nothing, lines As String() = Nothing
+            WithModal(Sub() Raise(f.DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(2, 0)), Sub(w)
+                                                                                                                   title = w.Text
+                                                                                                                   lines = CType(w, HelpGrid).DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Format("{0:yyyy-MM-dd} {1} {2:0.##} {3:0.##}", r.Cells(0).Value, r.Cells(1).Value, r.Cells(2).Value, r.Cells(3).Value)).ToArray()
+                                                                                                               End Sub)
+            Assert.Equal("View Item Ledger : A100", title)
+            Assert.Equal({"2026-02-10 1 5 50", "2026-03-05 2 3 30", "2026-03-20 1 -10 -100"}, lines)
         End Using
     End Sub
 
