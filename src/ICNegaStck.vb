@@ -48,7 +48,7 @@ Public Class ICNegaStck
         End Select
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
-    Private Sub GLTranlist_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ICNegaStck_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim aVersion = ""
         ' The version is read from a DLL named after this assembly in sComponentPath. If that file
@@ -101,24 +101,24 @@ Public Class ICNegaStck
     End Sub
 
 
-    Private Sub h_acctcdfm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles h_itemcdfm.Click
+    Private Sub h_itemcdfm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles h_itemcdfm.Click
         itemcdfm.Text = HelpShow("itemcode", Me.Name, itemcdfm.Text, "itemcode", sBranCode, "")
         itemcdfm.Focus()
     End Sub
 
-    Private Sub h_acctcdto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles h_itemcdto.Click
+    Private Sub h_itemcdto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles h_itemcdto.Click
         itemcdto.Text = HelpShow("itemcode", Me.Name, itemcdto.Text, "itemcode", sBranCode, "")
         itemcdto.Focus()
     End Sub
 
-    Private Sub acctcdfm_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles itemcdfm.KeyDown
+    Private Sub itemcdfm_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles itemcdfm.KeyDown
         If e.KeyCode = Keys.F2 Then
             itemcdfm.Text = HelpShow("itemcode", Me.Name, itemcdfm.Text, "itemcode", sBranCode, "")
             itemcdfm.Focus()
         End If
     End Sub
 
-    Private Sub acctcdto_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles itemcdto.KeyDown
+    Private Sub itemcdto_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles itemcdto.KeyDown
         If e.KeyCode = Keys.F2 Then
             itemcdto.Text = HelpShow("itemcode", Me.Name, itemcdto.Text, "itemcode", sBranCode, "")
             itemcdto.Focus()
@@ -391,7 +391,7 @@ Public Class ICNegaStck
         ogl.Dispose()
 
     End Sub
-    Private Sub GLTranlist_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub ICNegaStck_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         Me.Cursor = Cursors.Default
     End Sub
 
