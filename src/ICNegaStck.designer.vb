@@ -31,8 +31,8 @@ Partial Class ICNegaStck
         Me.tamount = New System.Windows.Forms.TextBox()
         Me.tqty = New System.Windows.Forms.TextBox()
         Me.MenuStrip = New System.Windows.Forms.MenuStrip()
-        Me.GeneralLedgerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.CompanyProfileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExportToExcelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator()
         Me.ExitToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -42,7 +42,7 @@ Partial Class ICNegaStck
         Me.cmdPrnt = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
         Me.cmdExt = New System.Windows.Forms.ToolStripButton()
-        Me.PanelAcct = New System.Windows.Forms.Panel()
+        Me.PanelCriteria = New System.Windows.Forms.Panel()
         Me.BranDefault = New System.Windows.Forms.Button()
         Me.BranAll = New System.Windows.Forms.Button()
         Me.h_brandcdto = New System.Windows.Forms.Button()
@@ -69,7 +69,7 @@ Partial Class ICNegaStck
         Me.Panel1.SuspendLayout()
         Me.MenuStrip.SuspendLayout()
         Me.ToolStrip.SuspendLayout()
-        Me.PanelAcct.SuspendLayout()
+        Me.PanelCriteria.SuspendLayout()
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -145,7 +145,7 @@ Partial Class ICNegaStck
         'MenuStrip
         '
         Me.MenuStrip.BackColor = System.Drawing.Color.Lavender
-        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GeneralLedgerToolStripMenuItem, Me.ExitToolStripMenuItem})
+        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.ExitToolStripMenuItem})
         Me.MenuStrip.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip.Name = "MenuStrip"
         Me.MenuStrip.Padding = New System.Windows.Forms.Padding(9, 3, 0, 3)
@@ -153,18 +153,18 @@ Partial Class ICNegaStck
         Me.MenuStrip.TabIndex = 309
         Me.MenuStrip.Text = "MenuStrip"
         '
-        'GeneralLedgerToolStripMenuItem
+        'FileToolStripMenuItem
         '
-        Me.GeneralLedgerToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CompanyProfileToolStripMenuItem, Me.ToolStripSeparator8, Me.ExitToolStripMenuItem2})
-        Me.GeneralLedgerToolStripMenuItem.Name = "GeneralLedgerToolStripMenuItem"
-        Me.GeneralLedgerToolStripMenuItem.Size = New System.Drawing.Size(50, 29)
-        Me.GeneralLedgerToolStripMenuItem.Text = "&File"
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExportToExcelToolStripMenuItem, Me.ToolStripSeparator8, Me.ExitToolStripMenuItem2})
+        Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
+        Me.FileToolStripMenuItem.Size = New System.Drawing.Size(50, 29)
+        Me.FileToolStripMenuItem.Text = "&File"
         '
-        'CompanyProfileToolStripMenuItem
+        'ExportToExcelToolStripMenuItem
         '
-        Me.CompanyProfileToolStripMenuItem.Name = "CompanyProfileToolStripMenuItem"
-        Me.CompanyProfileToolStripMenuItem.Size = New System.Drawing.Size(200, 30)
-        Me.CompanyProfileToolStripMenuItem.Text = "Export to Excel"
+        Me.ExportToExcelToolStripMenuItem.Name = "ExportToExcelToolStripMenuItem"
+        Me.ExportToExcelToolStripMenuItem.Size = New System.Drawing.Size(200, 30)
+        Me.ExportToExcelToolStripMenuItem.Text = "Export to Excel"
         '
         'ToolStripSeparator8
         '
@@ -235,38 +235,38 @@ Partial Class ICNegaStck
         Me.cmdExt.Text = "&Close"
         Me.cmdExt.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         '
-        'PanelAcct
+        'PanelCriteria
         '
-        Me.PanelAcct.BackColor = System.Drawing.Color.White
-        Me.PanelAcct.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.PanelAcct.Controls.Add(Me.locanone)
-        Me.PanelAcct.Controls.Add(Me.BranDefault)
-        Me.PanelAcct.Controls.Add(Me.locaall)
-        Me.PanelAcct.Controls.Add(Me.BranAll)
-        Me.PanelAcct.Controls.Add(Me.localist)
-        Me.PanelAcct.Controls.Add(Me.h_brandcdto)
-        Me.PanelAcct.Controls.Add(Me.brandcdto)
-        Me.PanelAcct.Controls.Add(Me.Label9)
-        Me.PanelAcct.Controls.Add(Me.h_brandcdfm)
-        Me.PanelAcct.Controls.Add(Me.Label10)
-        Me.PanelAcct.Controls.Add(Me.brandcdfm)
-        Me.PanelAcct.Controls.Add(Me.BranchList)
-        Me.PanelAcct.Controls.Add(Me.Label2)
-        Me.PanelAcct.Controls.Add(Me.dateto)
-        Me.PanelAcct.Controls.Add(Me.Label1)
-        Me.PanelAcct.Controls.Add(Me.datefm)
-        Me.PanelAcct.Controls.Add(Me.h_itemcdto)
-        Me.PanelAcct.Controls.Add(Me.itemcdto)
-        Me.PanelAcct.Controls.Add(Me.Label4)
-        Me.PanelAcct.Controls.Add(Me.h_itemcdfm)
-        Me.PanelAcct.Controls.Add(Me.Label5)
-        Me.PanelAcct.Controls.Add(Me.itemcdfm)
-        Me.PanelAcct.Dock = System.Windows.Forms.DockStyle.Top
-        Me.PanelAcct.Location = New System.Drawing.Point(0, 83)
-        Me.PanelAcct.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
-        Me.PanelAcct.Name = "PanelAcct"
-        Me.PanelAcct.Size = New System.Drawing.Size(1538, 158)
-        Me.PanelAcct.TabIndex = 311
+        Me.PanelCriteria.BackColor = System.Drawing.Color.White
+        Me.PanelCriteria.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.PanelCriteria.Controls.Add(Me.locanone)
+        Me.PanelCriteria.Controls.Add(Me.BranDefault)
+        Me.PanelCriteria.Controls.Add(Me.locaall)
+        Me.PanelCriteria.Controls.Add(Me.BranAll)
+        Me.PanelCriteria.Controls.Add(Me.localist)
+        Me.PanelCriteria.Controls.Add(Me.h_brandcdto)
+        Me.PanelCriteria.Controls.Add(Me.brandcdto)
+        Me.PanelCriteria.Controls.Add(Me.Label9)
+        Me.PanelCriteria.Controls.Add(Me.h_brandcdfm)
+        Me.PanelCriteria.Controls.Add(Me.Label10)
+        Me.PanelCriteria.Controls.Add(Me.brandcdfm)
+        Me.PanelCriteria.Controls.Add(Me.BranchList)
+        Me.PanelCriteria.Controls.Add(Me.Label2)
+        Me.PanelCriteria.Controls.Add(Me.dateto)
+        Me.PanelCriteria.Controls.Add(Me.Label1)
+        Me.PanelCriteria.Controls.Add(Me.datefm)
+        Me.PanelCriteria.Controls.Add(Me.h_itemcdto)
+        Me.PanelCriteria.Controls.Add(Me.itemcdto)
+        Me.PanelCriteria.Controls.Add(Me.Label4)
+        Me.PanelCriteria.Controls.Add(Me.h_itemcdfm)
+        Me.PanelCriteria.Controls.Add(Me.Label5)
+        Me.PanelCriteria.Controls.Add(Me.itemcdfm)
+        Me.PanelCriteria.Dock = System.Windows.Forms.DockStyle.Top
+        Me.PanelCriteria.Location = New System.Drawing.Point(0, 83)
+        Me.PanelCriteria.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
+        Me.PanelCriteria.Name = "PanelCriteria"
+        Me.PanelCriteria.Size = New System.Drawing.Size(1538, 158)
+        Me.PanelCriteria.TabIndex = 311
         '
         'BranDefault
         '
@@ -533,7 +533,7 @@ Partial Class ICNegaStck
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(1538, 842)
         Me.Controls.Add(Me.DataGridView1)
-        Me.Controls.Add(Me.PanelAcct)
+        Me.Controls.Add(Me.PanelCriteria)
         Me.Controls.Add(Me.ToolStrip)
         Me.Controls.Add(Me.MenuStrip)
         Me.Controls.Add(Me.Panel1)
@@ -548,8 +548,8 @@ Partial Class ICNegaStck
         Me.MenuStrip.PerformLayout()
         Me.ToolStrip.ResumeLayout(False)
         Me.ToolStrip.PerformLayout()
-        Me.PanelAcct.ResumeLayout(False)
-        Me.PanelAcct.PerformLayout()
+        Me.PanelCriteria.ResumeLayout(False)
+        Me.PanelCriteria.PerformLayout()
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
@@ -561,8 +561,8 @@ Partial Class ICNegaStck
     Friend WithEvents tamount As System.Windows.Forms.TextBox
     Friend WithEvents tqty As System.Windows.Forms.TextBox
     Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
-    Friend WithEvents GeneralLedgerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CompanyProfileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportToExcelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ExitToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -571,7 +571,7 @@ Partial Class ICNegaStck
     Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents cmdPrnt As System.Windows.Forms.ToolStripButton
     Friend WithEvents cmdExt As System.Windows.Forms.ToolStripButton
-    Friend WithEvents PanelAcct As System.Windows.Forms.Panel
+    Friend WithEvents PanelCriteria As System.Windows.Forms.Panel
     Friend WithEvents h_brandcdto As System.Windows.Forms.Button
     Friend WithEvents brandcdto As System.Windows.Forms.TextBox
     Friend WithEvents Label9 As System.Windows.Forms.Label

@@ -403,7 +403,7 @@ Public Class ICNegaStck
 
     End Sub
 
-    Private Sub CompanyProfileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CompanyProfileToolStripMenuItem.Click
+    Private Sub ExportToExcelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToExcelToolStripMenuItem.Click
         ' Export reads from the grid, so it needs a report shown first.
         If DataGridView1.Rows.Count <= 0 Then
             MsgBox("No Data Exist to Export!")

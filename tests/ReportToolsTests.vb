@@ -46,11 +46,11 @@ Public Class ReportToolsTests
     <Fact>
     Sub ExportWritesTheGridToTheChosenFile()
         Using f = OpenForm()
-            Assert.Equal("No Data Exist to Export!", MsgOf(Sub() f.CompanyProfileToolStripMenuItem.PerformClick()))
+            Assert.Equal("No Data Exist to Export!", MsgOf(Sub() f.ExportToExcelToolStripMenuItem.PerformClick()))
             f.cmdShowReport.PerformClick()
             Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
             ' The save dialog opens with its file name box focused: the path goes there, then Enter.
-            WithModal(Sub() f.CompanyProfileToolStripMenuItem.PerformClick(), Sub(w)
+            WithModal(Sub() f.ExportToExcelToolStripMenuItem.PerformClick(), Sub(w)
                                                                                    w.ActiveControl.Text = file
                                                                                    SendKeys.Send("{ENTER}")
                                                                                End Sub)
