@@ -12,7 +12,7 @@ Public Class ICNegaStck
 
     Private ActiInit As Integer = 0
 
-    Private misErrors As VariantType
+    Private misErrors As Integer
     Private mQuery As String
     Private mErrMessage As String
     Private AlowAdd As Boolean
@@ -31,10 +31,10 @@ Public Class ICNegaStck
         Select Case MYKEY
 
             Case Keys.Enter
-                Dim Ctlx_name = ActiveControl.GetType().Name.Trim().ToString()
+                Dim ctlName = ActiveControl.GetType().Name
                 ' Enter moves to the next field only for these exact control type names. On other
                 ' controls, such as buttons and the grid, Enter keeps its normal action.
-                Select Case Ctlx_name.ToUpper
+                Select Case ctlName.ToUpper
                     Case "TextBox".ToUpper
                         System.Windows.Forms.SendKeys.Send("{tab}")
                         Return True
@@ -54,12 +54,12 @@ Public Class ICNegaStck
         ' The version is read from a DLL named after this assembly in sComponentPath. If that file
         ' is absent, the title shows an empty version.
         Dim sCheckFile As String = Me.GetType.Assembly.GetName.Name
-        Dim oAssemblyInfo As Object
+        Dim oVersionInfo As FileVersionInfo
         sCheckFile = sCheckFile & ".dll"
 
         If System.IO.File.Exists(sComponentPath + "\" + sCheckFile) = True Then
-            oAssemblyInfo = FileVersionInfo.GetVersionInfo(sComponentPath + "\" + sCheckFile)
-            aVersion = oAssemblyInfo.FileVersion.ToString
+            oVersionInfo = FileVersionInfo.GetVersionInfo(sComponentPath + "\" + sCheckFile)
+            aVersion = oVersionInfo.FileVersion.ToString
         End If
 
         Me.Text = sMenudesc & " @ " & sCompName & " (" & sUserId & ") Ver. " & aVersion
@@ -316,7 +316,6 @@ Public Class ICNegaStck
         ' BalQty -2, so the row is listed.
         mQuery = mQuery + "having (sum(drqty)-sum(crqty))<0 "
         mQuery = mQuery + "order by brancode,itemcode,itemdesc,branddesc "
-        dtTable = New DataTable("RptTable")
         dtTable = getdataseq(dsnCompType, dsnCompStr, mQuery)
 
         DataGridView1.DataSource = dtTable.DefaultView
@@ -503,7 +502,6 @@ Public Class ICNegaStck
 
 
     Private Function ConvertToHtmlFile() As String
-        Dim strHTML As String = ""
         Dim sb As StringBuilder = New StringBuilder()
         sb.Append("<html xmlns='http://www.w3.org/1999/xhtml'>")
         sb.Append("<head>")
@@ -614,7 +612,6 @@ Public Class ICNegaStck
 
         sb.Append("</body>")
         sb.Append("</html>")
-        strHTML = sb.ToString()
-        Return strHTML
+        Return sb.ToString()
     End Function
 End Class
