@@ -413,7 +413,7 @@ Public Class ICNegaStck
         ' The suggested file name is the form name plus ".xls".
         ofdlg.FileName = Trim(Me.Name) + ".xls"
         If ofdlg.ShowDialog() = DialogResult.OK Then
-            ExportToCsV(DataGridView1, ofdlg.FileName)
+            ExportToCsv(DataGridView1, ofdlg.FileName)
         End If
     End Sub
 
@@ -496,7 +496,7 @@ Public Class ICNegaStck
         ofdlg.Filter = "Excel Documents (*.xls)|*.xls"
         ofdlg.FileName = Trim(Me.Name) + ".xls"
         If ofdlg.ShowDialog() = DialogResult.OK Then
-            ExportToCsV(DataGridView1, ofdlg.FileName)
+            ExportToCsv(DataGridView1, ofdlg.FileName)
         End If
     End Sub
 

@@ -38,7 +38,7 @@ Module modData
     End Function
 
     ' Writes the grid's visible columns, a header line then a line a row, comma-separated.
-    Public Sub ExportToCsV(ByVal grid As DataGridView, ByVal fileName As String)
+    Public Sub ExportToCsv(ByVal grid As DataGridView, ByVal fileName As String)
         Dim sb As New System.Text.StringBuilder
         Dim cols = grid.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).ToList()
         sb.AppendLine(String.Join(",", cols.Select(Function(c) CsvField(c.HeaderText))))
